@@ -1,0 +1,6 @@
+''' <summary>
+''' Holds only the designer picture box and has no code.
+''' </summary>
+Public Class FormError
+
+End Class
