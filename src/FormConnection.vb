@@ -115,6 +115,7 @@ Public Class FormConnection
     Private Sub ClearResult()
         LabelResult.BackColor = Color.Silver
         LabelResult.Text = ""
+        ButtonOk.Enabled = False
     End Sub
 
     Private Sub CheckConnect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckConnect.CheckedChanged
