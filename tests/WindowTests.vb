@@ -40,6 +40,13 @@ Public Class WindowTests
         GatherInformation()
     End Sub
 
+    ''' <summary>Shows the window with its owner, as the window that opens it does.</summary>
+    Private Shared Function Shown(Of T As Form)(ByVal window As T, ByVal owner As Form) As T
+        window.Owner = owner
+        window.Show()
+        Return window
+    End Function
+
     Private Shared Function Done(ByVal action As Action) As Boolean
         action()
         Return True
@@ -86,13 +93,27 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub ConnectionWindow_ShowsNGWhereNothingAnswers()
+        SaveSettings(False)
+        Using silent As New ControllerPort("sleep 30")
+            Environment.CurrentDirectory = silent.Folder
+            OnUiThread(
+                Sub()
+                    Dim window As FormConnection = MyProject.Forms.FormConnection
+                    window.Show()
+                    Assert.Equal("NG", window.LabelResult.Text)
+                    Assert.False(window.CheckConnect.Checked)
+                    Assert.False(window.ButtonOk.Enabled)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SimpleWindow_SendsTheChosenSpeed_OpensAndComesBackWhenTheControllerCloses()
         ConnectAndGather()
         OnUiThread(
             Sub()
-                Dim window As FormMain = MyProject.Forms.FormMain
-                window.Owner = MyProject.Forms.FormConnection
-                window.Show()
+                Dim window As FormMain = Shown(MyProject.Forms.FormMain, MyProject.Forms.FormConnection)
                 Dim mode As ClassSSHC2B.mode_t
                 Dim speed_ms As Double
 
@@ -120,9 +141,7 @@ Public Class WindowTests
         ConnectAndGather()
         OnUiThread(
             Sub()
-                Dim window As FormMain_Adv = MyProject.Forms.FormMain_Adv
-                window.Owner = MyProject.Forms.FormConnection
-                window.Show()
+                Dim window As FormMain_Adv = Shown(MyProject.Forms.FormMain_Adv, MyProject.Forms.FormConnection)
                 window.RadioUnitSec1.Checked = True
                 window.RadioTimer1.Checked = True
                 window.NUDRepeatCount1.Value = 3
@@ -148,9 +167,7 @@ Public Class WindowTests
         ConnectAndGather()
         OnUiThread(
             Sub()
-                Dim window As FormMain_Adv = MyProject.Forms.FormMain_Adv
-                window.Owner = MyProject.Forms.FormConnection
-                window.Show()
+                Dim window As FormMain_Adv = Shown(MyProject.Forms.FormMain_Adv, MyProject.Forms.FormConnection)
                 ' Out of range: the delay is limited to 999.9 ms.
                 window.TextTDelay1.Text = "1500"
                 window.ButtonSet1.PerformClick()
@@ -179,9 +196,7 @@ Public Class WindowTests
         ConnectAndGather()
         OnUiThread(
             Sub()
-                Dim window As FormMain_Adv = MyProject.Forms.FormMain_Adv
-                window.Owner = MyProject.Forms.FormConnection
-                window.Show()
+                Dim window As FormMain_Adv = Shown(MyProject.Forms.FormMain_Adv, MyProject.Forms.FormConnection)
                 window.CheckOpen1.Checked = True
                 Dim counter As Integer
                 gController.GetCounter(1, counter)
@@ -197,9 +212,7 @@ Public Class WindowTests
         ConnectAndGather()
         OnUiThread(
             Sub()
-                Dim window As FormUserDef = MyProject.Forms.FormUserDef
-                window.Owner = MyProject.Forms.FormMain_Adv
-                window.Show()
+                Dim window As FormUserDef = Shown(MyProject.Forms.FormUserDef, MyProject.Forms.FormMain_Adv)
                 window.ComboShutterNo.SelectedItem = "6"
                 window.ComboShutterType.SelectedItem = "TYPE-B"
                 window.TextName.Text = "cam*1"
