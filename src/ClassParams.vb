@@ -49,7 +49,7 @@ Public Class ClassParams
 
   Public Sub LoadParameters()
     Dim fileName As String
-    Dim resultStrBuilder As New System.Text.StringBuilder
+    Dim resultStrBuilder As New System.Text.StringBuilder(32)
 
     Dim result_IsAdvanced As Integer
 

@@ -108,7 +108,8 @@ Public Class ClassSSHC2B
   End Function
   ''' <summary>
   ''' Both shutters are closed before the port is released, but only if connected. Errors are
-  ''' ignored, and the flag is always cleared.
+  ''' ignored, the port is released even when a close command fails, and the flag is always
+  ''' cleared.
   ''' </summary>
   Public Sub Disconnect()
     Try
@@ -116,6 +117,9 @@ Public Class ClassSSHC2B
         Me.SetClose(1)
         Me.SetClose(2)
       End If
+    Catch
+    End Try
+    Try
       thePort.Close()
     Catch
     End Try

@@ -2,6 +2,8 @@ Imports System.IO.Ports
 
 Public Class FormConnection
     Dim defaultPortNo As Integer = gIniFile.mComPortNo
+    ' True once SetPortNo has chosen the port, which Load then keeps over the saved one.
+    Dim flagSetPortNo As Boolean = False
     ''' <summary>
     ''' Any value other than -1 makes CheckConnect_CheckedChanged return at once, so code can
     ''' uncheck the box without running the connect or disconnect logic.
@@ -18,7 +20,7 @@ Public Class FormConnection
         gIniFile.LoadParameters()
 
         ComboBaudRate.SelectedItem = gIniFile.mBaudRate.ToString
-        defaultPortNo = gIniFile.mComPortNo
+        If Not flagSetPortNo Then defaultPortNo = gIniFile.mComPortNo
         ComboPortNo.Items.Clear()
         LabelResult.Text = ""
 
@@ -110,6 +112,7 @@ Public Class FormConnection
 
     Public Sub SetPortNo(ByVal portNo As Integer)
         defaultPortNo = portNo
+        flagSetPortNo = True
     End Sub
 
     Private Sub ClearResult()

@@ -128,8 +128,9 @@ Public Class FormMain
                     Me.Close()
                 End If
             Catch ex As Exception
-                ' Only messages containing "connection" close the form. Other errors are ignored
-                ' and polling continues.
+                ' Only messages containing "connection" close the form. Other errors are ignored,
+                ' this poll counts as under operation, so Exit stays as it is, and polling continues.
+                isCH1CH2OperationFinished = True
                 If ex.Message.Contains("connection") Then
                     Me.DialogResult = Windows.Forms.DialogResult.Abort
                     Me.TimerS.Stop()

@@ -84,8 +84,9 @@ Public Class FormMain_Adv
             ' Set the exist state.
             GroupBox1.Enabled = True
 
-            ' Set the repeat count.
-            NUDRepeatCount1.Value = gChannelParams(1).repeatCount
+            ' Set the repeat count. A count of 0 shows as the spinner's minimum, and the spinner
+            ' is disabled below.
+            NUDRepeatCount1.Value = Math.Max(gChannelParams(1).repeatCount, NUDRepeatCount1.Minimum)
 
             ' Set the counter.
             LabelCounter1.Text = gChannelParams(1).counter.ToString
@@ -142,7 +143,7 @@ Public Class FormMain_Adv
             GroupBox2.Enabled = True
 
             ' Set the repeat count.
-            NUDRepeatCount2.Value = gChannelParams(2).repeatCount
+            NUDRepeatCount2.Value = Math.Max(gChannelParams(2).repeatCount, NUDRepeatCount2.Minimum)
 
             ' Set the counter.
             LabelCounter2.Text = gChannelParams(2).counter.ToString
@@ -395,7 +396,9 @@ Public Class FormMain_Adv
                 End If
             Catch ex As Exception
                 ' Only exceptions whose message contains "connection" end the form. Any other
-                ' exception during polling is dropped, and the next tick tries again.
+                ' exception during polling is dropped, this tick counts as open, so the buttons stay
+                ' as they are, and the next tick tries again.
+                flascIsOpen = True
                 If ex.Message.Contains("connection") = True Then
                     DialogResult = Windows.Forms.DialogResult.Abort
                     TimerA.Stop()
@@ -671,8 +674,10 @@ Public Class FormMain_Adv
                 Exit Sub
             End If
 
-            ' CheckValues tests the period against the repeatCount stored by the previous Set,
-            ' because the spinner value is stored only after CheckValues passes.
+            ' The spinner value is stored first, so CheckValues tests the period against the count
+            ' sent with it. The spinner range of 1 to 999999 set at load time keeps this Int32
+            ' conversion in range.
+            gChannelParams(1).repeatCount = Convert.ToInt32(NUDRepeatCount1.Value)
             If CheckValues(1) Then
                 If RadioTimer1.Checked Then
                     gChannelParams(1).shutterMode = ClassSSHC2B.mode_t.TIMER
@@ -684,9 +689,6 @@ Public Class FormMain_Adv
 
                 gController.SetDelayTime(1, gChannelParams(1).delayTime_ms)
                 gController.SetShutterSpeed_ms(1, gChannelParams(1).shutterSpeed_ms)
-                ' The spinner range of 1 to 999999 set at load time keeps this Int32 conversion in
-                ' range.
-                gChannelParams(1).repeatCount = Convert.ToInt32(NUDRepeatCount1.Value)
                 gController.SetRepeatCount(1, gChannelParams(1).repeatCount)
 
                 ' When repeatCount = 1, the application will set the default value of repeatFreq.
@@ -723,6 +725,7 @@ Public Class FormMain_Adv
                 Exit Sub
             End If
 
+            gChannelParams(2).repeatCount = Convert.ToInt32(NUDRepeatCount2.Value)
             If CheckValues(2) Then
                 If RadioTimer2.Checked Then
                     gChannelParams(2).shutterMode = ClassSSHC2B.mode_t.TIMER
@@ -734,7 +737,6 @@ Public Class FormMain_Adv
 
                 gController.SetDelayTime(2, gChannelParams(2).delayTime_ms)
                 gController.SetShutterSpeed_ms(2, gChannelParams(2).shutterSpeed_ms)
-                gChannelParams(2).repeatCount = Convert.ToInt32(NUDRepeatCount2.Value)
                 gController.SetRepeatCount(2, gChannelParams(2).repeatCount)
 
                 ' When repeatCount = 1, the application will set the default value of repeatFreq.

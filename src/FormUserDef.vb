@@ -6,7 +6,8 @@ Public Class FormUserDef
     Private flagCallProc As Boolean = True
 
     Private Sub FormEditor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        shutterParams = gShutterParams
+        ' A copy, so edits reach gShutterParams only when Save has sent them.
+        shutterParams = CType(gShutterParams.Clone(), shutterParams_t())
         ' Only slots 5, 6 and 7 can be chosen and edited. Selecting one fills the fields through
         ' SelectedIndexChanged.
         ComboShutterNo.SelectedItem = "5"

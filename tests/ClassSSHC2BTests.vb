@@ -13,6 +13,17 @@ Public Class ClassSSHC2BTests
     End Sub
 
     <Fact>
+    Public Sub Disconnect_WhereTheControllerAnswersBusyToClose_StillClosesThePort()
+        Using port As New ControllerPort(ControllerPort.BusyOn("CLOSE*"))
+            gController.Connect(port.PortPath, 9600)
+            Assert.True(gController.IsConnected())
+            gController.Disconnect()
+            Assert.False(gController.IsConnected())
+            Assert.False(gController.IsOpen())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Connect_ToTheController_Passes()
         Using port As New ControllerPort()
             gController.Connect(port.PortPath, 9600)

@@ -22,6 +22,16 @@ Public Class ControllerPort
         End While
     End Sub
 
+    ''' <summary>
+    ''' A command for a controller that answers "B", busy, to the commands that match the shell
+    ''' pattern busyCommands, and "S" to all others.
+    ''' </summary>
+    Public Shared Function BusyOn(ByVal busyCommands As String) As String
+        Dim script As String = Path.GetTempFileName()
+        File.WriteAllText(script, "while read -r line; do case ""$line"" in " & busyCommands & ") printf 'B\r\n';; *) printf 'S\r\n';; esac; done")
+        Return "sh " & script
+    End Function
+
     Public ReadOnly Property PortPath As String
         Get
             Return Path.Combine(Folder, "COM3")

@@ -16,7 +16,7 @@ Public Class SettingsFileTests
         saved.mSpeedType(1) = 4
         saved.mSpeedType(2) = 12
         saved.mUnitName(1) = "s"
-        saved.mUnitName(2) = "Hz"
+        saved.mUnitName(2) = "Hz of the second channel"
         saved.mIsAdvanced = True
         saved.SaveParameters()
 
@@ -26,7 +26,7 @@ Public Class SettingsFileTests
         Assert.Equal(7, loaded.mComPortNo)
         Assert.Equal(38400, loaded.mBaudRate)
         Assert.Equal({0, 4, 12}, loaded.mSpeedType)
-        Assert.Equal({Nothing, "s", "Hz"}, loaded.mUnitName)
+        Assert.Equal({Nothing, "s", "Hz of the second channel"}, loaded.mUnitName)
         Assert.True(loaded.mIsAdvanced)
 
         Dim defaults As New ClassParams

@@ -137,6 +137,24 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub SimpleWindow_KeepsExitDisabledWhileTheStatusPollFails()
+        Using busy As New ControllerPort(ControllerPort.BusyOn("STAT*"))
+            gController.Connect(busy.PortPath, 9600)
+            gChannelParams(1).shutterNo = 1
+            OnUiThread(
+                Sub()
+                    Dim window As FormMain = Shown(MyProject.Forms.FormMain, MyProject.Forms.FormConnection)
+                    window.CheckOpenCh1.Checked = True
+                    Assert.False(window.ButtonExit.Enabled)
+                    ' Each status poll is answered busy: the channel may still be open.
+                    Pump(600)
+                    Assert.False(window.ButtonExit.Enabled)
+                    Assert.Equal("CLOSE", window.CheckOpenCh1.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdvancedWindow_SetSendsTheValuesConvertedFromTheChosenUnit()
         ConnectAndGather()
         OnUiThread(
@@ -175,28 +193,32 @@ Public Class WindowTests
                 Assert.Equal("Invalid value(s).Please check.", window.LabelError.Text)
                 AssertChannel(ClassSSHC2B.mode_t.BULB, 0, 25, 1, 1)
 
-                window.TextTDelay1.Text = "0"
-                window.TextTSpeed1.Text = "100"
-                window.NUDRepeatCount1.Value = 3
-                window.ButtonSet1.PerformClick()
-                AssertChannel(ClassSSHC2B.mode_t.BULB, 0, 100, 3, 1)
-
-                ' 900 ms open after 200 ms delay don't fit a 1000 ms repeat period: 0.9 Hz fits.
+                ' 900 ms open after 200 ms delay don't fit a 1000 ms repeat period, checked against
+                ' the count of 3 set with them: 0.9 Hz fits.
                 window.TextTDelay1.Text = "200"
                 window.TextTSpeed1.Text = "900"
+                window.NUDRepeatCount1.Value = 3
                 window.ButtonSet1.PerformClick()
                 Assert.Equal("1111.1", window.TextTRepeat1.Text)
                 Assert.Equal("Invalid value(s).Please check.", window.LabelError.Text)
-                AssertChannel(ClassSSHC2B.mode_t.BULB, 0, 100, 3, 1)
+                AssertChannel(ClassSSHC2B.mode_t.BULB, 0, 25, 1, 1)
+
+                window.TextTDelay1.Text = "0"
+                window.TextTSpeed1.Text = "100"
+                window.ButtonSet1.PerformClick()
+                AssertChannel(ClassSSHC2B.mode_t.BULB, 0, 100, 3, 0.9)
             End Sub)
     End Sub
 
     <Fact>
     Public Sub AdvancedWindow_OpenOpensTheChannelAndShowsItsCounter()
         ConnectAndGather()
+        gChannelParams(2).repeatCount = 0
         OnUiThread(
             Sub()
                 Dim window As FormMain_Adv = Shown(MyProject.Forms.FormMain_Adv, MyProject.Forms.FormConnection)
+                ' A stored count of 0 shows the channel with its count disabled.
+                Assert.False(window.NUDRepeatCount2.Enabled)
                 window.CheckOpen1.Checked = True
                 Dim counter As Integer
                 gController.GetCounter(1, counter)
@@ -239,6 +261,7 @@ Public Class WindowTests
                 Assert.Equal("24", window.TextVp.Text)
                 gController.GetShutterVoltage(6, v_pulses, v_hold)
                 Assert.Equal(20, v_pulses)
+                Assert.Equal(20, gShutterParams(6).v_pulses)
 
                 window.ButtonSelect1.PerformClick()
                 window.ButtonSelect2.PerformClick()
