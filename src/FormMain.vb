@@ -63,7 +63,7 @@ Public Class FormMain
     ''' Abort when the link is lost.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerS.Tick
-        Dim isCH1CH2OperationFinished As Boolean = False
+        Dim isCH1CH2UnderOperation As Boolean = False
 
         If gController.IsConnected() Then
             Try
@@ -100,7 +100,7 @@ Public Class FormMain
                         End If
                     Else
                         ' under operation
-                        isCH1CH2OperationFinished = True
+                        isCH1CH2UnderOperation = True
                     End If
 
                     If status_code(4) = "C" Then
@@ -117,7 +117,7 @@ Public Class FormMain
                         End If
                     Else
                         ' under operation
-                        isCH1CH2OperationFinished = True
+                        isCH1CH2UnderOperation = True
                     End If
                 Else
                     Me.DialogResult = Windows.Forms.DialogResult.Abort
@@ -130,7 +130,7 @@ Public Class FormMain
             Catch ex As Exception
                 ' Only messages containing "connection" close the form. Other errors are ignored,
                 ' this poll counts as under operation, so Exit stays as it is, and polling continues.
-                isCH1CH2OperationFinished = True
+                isCH1CH2UnderOperation = True
                 If ex.Message.Contains("connection") Then
                     Me.DialogResult = Windows.Forms.DialogResult.Abort
                     Me.TimerS.Stop()
@@ -140,7 +140,7 @@ Public Class FormMain
             End Try
             ' Exit is re-enabled only after a channel was opened from this form and a later poll
             ' sees both channels closed.
-            If (isCH1CH2OperationFinished = False) And (flagIsOpen = True) Then
+            If (isCH1CH2UnderOperation = False) And (flagIsOpen = True) Then
                 SetButtonState(False)
                 flagIsOpen = False
             End If

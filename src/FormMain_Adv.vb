@@ -313,9 +313,8 @@ Public Class FormMain_Adv
 
     ' Timer A is used to render shutter status and interlock status.
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerA.Tick
-        ' flascIsOpen is this tick's reading. flagIsOpen is the field set by the OPEN buttons. The
-        ' two names differ by one letter.
-        Dim flascIsOpen As Boolean = False
+        ' isChannelOpen is this tick's reading. flagIsOpen is the field set by the OPEN buttons.
+        Dim isChannelOpen As Boolean = False
         Dim resp As String = ""
 
         If gController.IsConnected() Then
@@ -358,7 +357,7 @@ Public Class FormMain_Adv
 
                     Else
                         ' If the state is Open, set the flag to True.
-                        flascIsOpen = True
+                        isChannelOpen = True
 
                         ' Update the counter every time the shutter is opened.
                         If gChannelParams(1).repeatCount > 1 Then
@@ -380,7 +379,7 @@ Public Class FormMain_Adv
                             PictureOpen2.Image = My.Resources.big_led_grn
                         End If
                     Else
-                        flascIsOpen = True
+                        isChannelOpen = True
                         If gChannelParams(2).repeatCount > 1 Then
                             gController.GetCounter(2, gChannelParams(2).counter)
                             LabelCounter2.Text = gChannelParams(2).counter.ToString
@@ -398,7 +397,7 @@ Public Class FormMain_Adv
                 ' Only exceptions whose message contains "connection" end the form. Any other
                 ' exception during polling is dropped, this tick counts as open, so the buttons stay
                 ' as they are, and the next tick tries again.
-                flascIsOpen = True
+                isChannelOpen = True
                 If ex.Message.Contains("connection") = True Then
                     DialogResult = Windows.Forms.DialogResult.Abort
                     TimerA.Stop()
@@ -408,7 +407,7 @@ Public Class FormMain_Adv
             End Try
 
             ' If shutter is close.
-            If flascIsOpen = False And flagIsOpen = True Then
+            If isChannelOpen = False And flagIsOpen = True Then
                 ' The buttons come back once, on the first tick where neither channel reports open
                 ' after an OPEN button had opened one.
                 SetButtonState(False)
