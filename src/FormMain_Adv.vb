@@ -427,7 +427,6 @@ Public Class FormMain_Adv
     ''' disabled repeat box.
     ''' </summary>
     Private Function GetTextValues(ByVal channelNo As Integer) As Boolean
-        Dim retValue As Boolean
         Dim tempD As Double
 
         Try
@@ -507,14 +506,11 @@ Public Class FormMain_Adv
             LabelError.Text = ""
         Catch ex As Exception
             LabelError.Text = "Please enter only numbers."
-            ' The function result stays False. Fields converted before the failing one have
-            ' already been written to gChannelParams.
-            retValue = False
-            Exit Function
+            ' Fields converted before the failing one have already been written to gChannelParams.
+            Return False
         End Try
 
-        retValue = True
-        GetTextValues = retValue
+        Return True
     End Function
 
     ' Set new value of each parameter from shutter on channel (channelNo) to controls
